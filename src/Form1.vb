@@ -153,7 +153,7 @@ Public Class Form1
             If extY = ".zip" Then
                 Dim oPsi As New System.Diagnostics.ProcessStartInfo
                 oPsi.FileName = "7za.exe"
-                oPsi.Arguments = "x" & " " & "-y" & " " & "-o" & pathY & "\" & " " & "-p" & txtSCardUID.Text & " " & """" & ListBox1.Items.Item(i) & """"
+                oPsi.Arguments = "x" & " " & "-y" & " " & "-o" & pathY & Path.DirectorySeparatorChar & " " & "-p" & txtSCardUID.Text & " " & """" & ListBox1.Items.Item(i) & """"
                 oPsi.CreateNoWindow = True
                 oPsi.UseShellExecute = False
                 oPsi.RedirectStandardOutput = True

@@ -1,0 +1,52 @@
+Public Class SettingsTests
+    Inherits Harness
+
+    <Fact>
+    Public Sub Form3OkSavesTheIniAndCancelChangesNothing()
+        Dim f As Form1 = StartForm1()
+        Dim shown As New List(Of Boolean)
+        Using OnOpenForms(Function(d)
+                              If Not TypeOf d Is Form3 Then Return False
+                              Dim f3 As Form3 = DirectCast(d, Form3)
+                              shown.AddRange({f3.CheckBox1.Checked, f3.CheckBox2.Checked, f3.CheckBox3.Checked})
+                              f3.CheckBox1.Checked = True
+                              f3.CheckBox3.Checked = True
+                              f3.OK_Button.PerformClick()
+                              Return True
+                          End Function)
+            f.設定TToolStripMenuItem.PerformClick()
+        End Using
+        Assert.Equal({False, False, False}, shown)
+        Assert.Equal({1, 0, 1}, {f.optionsettings.DelAfterE, f.optionsettings.DelAfterD, f.optionsettings.saizenmen})
+
+        Dim saved As String = File.ReadAllText(IniFile)
+        Dim g As Form1 = StartForm1()
+        Assert.True(g.TopMost)
+        Assert.Equal({1, 0, 1}, {g.optionsettings.DelAfterE, g.optionsettings.DelAfterD, g.optionsettings.saizenmen})
+
+        'ツールバーから開き、全部外してキャンセル
+        shown.Clear()
+        Using OnOpenForms(Function(d)
+                              If Not TypeOf d Is Form3 Then Return False
+                              Dim f3 As Form3 = DirectCast(d, Form3)
+                              shown.AddRange({f3.CheckBox1.Checked, f3.CheckBox2.Checked, f3.CheckBox3.Checked})
+                              f3.CheckBox1.Checked = False
+                              f3.CheckBox3.Checked = False
+                              f3.Cancel_Button.PerformClick()
+                              Return True
+                          End Function)
+            g.ToolStripButton3.PerformClick()
+        End Using
+        Assert.Equal({True, False, True}, shown)
+        Assert.Equal({1, 0, 1}, {g.optionsettings.DelAfterE, g.optionsettings.DelAfterD, g.optionsettings.saizenmen})
+        Assert.Equal(saved, File.ReadAllText(IniFile))
+    End Sub
+
+    <Fact>
+    Public Sub ReadmeShipsBesideTheProgramAndExitClosesForm1()
+        Assert.True(File.Exists(Path.Combine(My.MyProject.Application.Info.DirectoryPath, "Readme.txt")))
+        Dim f As Form1 = StartForm1()
+        f.終了XToolStripMenuItem1.PerformClick()
+        Assert.True(f.IsDisposed)
+    End Sub
+End Class
