@@ -93,7 +93,7 @@ Public Class Form1
             'ListBox1のデータをクリアしてからセットする
             ListBox1.Items.Clear()
             ListBox1.Items.AddRange(ofd.FileNames)
-            angou()
+            angou(True)
         End If
 
     End Sub
@@ -123,7 +123,7 @@ Public Class Form1
         Me.Close()
     End Sub
 
-    Public Sub angou()
+    Public Sub angou(Optional encrypt As Boolean = False)
 
         '入力判定
         While txtSCardUID.Text = ""
@@ -138,6 +138,7 @@ Public Class Form1
 
             ElseIf f2.DialogResult = System.Windows.Forms.DialogResult.Cancel Then
                 Console.WriteLine("キャンセルボタンが押されました。")
+                f2.Dispose()
                 Exit Sub
             End If
             f2.Dispose()
@@ -150,17 +151,23 @@ Public Class Form1
             pathY = Path.GetDirectoryName(ListBox1.Items(i))
             fnameY = Path.GetFileNameWithoutExtension(ListBox1.Items(i))
 
-            If extY = ".zip" Then
+            If extY = ".zip" AndAlso Not encrypt Then
                 Dim oPsi As New System.Diagnostics.ProcessStartInfo
                 oPsi.FileName = "7za.exe"
-                oPsi.Arguments = "x" & " " & "-y" & " " & "-o" & pathY & Path.DirectorySeparatorChar & " " & "-p" & txtSCardUID.Text & " " & """" & ListBox1.Items.Item(i) & """"
+                oPsi.Arguments = "x" & " " & "-y" & " " & "-o" & pathY & Path.DirectorySeparatorChar & " " & """" & ListBox1.Items.Item(i) & """"
                 oPsi.CreateNoWindow = True
                 oPsi.UseShellExecute = False
                 oPsi.RedirectStandardOutput = True
+                oPsi.RedirectStandardInput = True
 
                 Dim oProc As System.Diagnostics.Process = System.Diagnostics.Process.Start(oPsi)
+                'パスワードはコマンドラインに載せず、標準入力で渡す
+                oProc.StandardInput.WriteLine(txtSCardUID.Text)
+                oProc.StandardInput.Close()
 
                 Dim v As String = oProc.StandardOutput.ReadToEnd()
+                oProc.WaitForExit()
+                oProc.Dispose()
                 v = v.Replace(vbCr & vbCrLf, vbLf)
                 Label2.Text = v
                 If Not v.IndexOf("Everything is Ok") <> -1 Then
@@ -178,16 +185,21 @@ Public Class Form1
             Else
                 Dim oPsi0 As New System.Diagnostics.ProcessStartInfo
                 oPsi0.FileName = "7za.exe"
-                oPsi0.Arguments = "a" & " " & "-mem=AES256" & " -ssw" & " " & "-p" & txtSCardUID.Text & " " & """" & ListBox1.Items.Item(i) & ".zip" & """" & " " & """" & ListBox1.Items.Item(i) & """"
+                oPsi0.Arguments = "a" & " " & "-mem=AES256" & " -ssw" & " " & "-p" & " " & """" & ListBox1.Items.Item(i) & ".zip" & """" & " " & """" & ListBox1.Items.Item(i) & """"
 
 
                 oPsi0.CreateNoWindow = True
                 oPsi0.UseShellExecute = False
                 oPsi0.RedirectStandardOutput = True
+                oPsi0.RedirectStandardInput = True
 
                 Dim oProc0 As System.Diagnostics.Process = System.Diagnostics.Process.Start(oPsi0)
+                oProc0.StandardInput.WriteLine(txtSCardUID.Text)
+                oProc0.StandardInput.Close()
 
                 Dim v0 As String = oProc0.StandardOutput.ReadToEnd()
+                oProc0.WaitForExit()
+                oProc0.Dispose()
 
                 v0 = v0.Replace(vbCr & vbCrLf, vbLf)
                 Label2.Text = v0
@@ -198,7 +210,7 @@ Public Class Form1
                         Try
                             File.Delete(ListBox1.Items.Item(i))
                         Catch ex As Exception
-                            Console.WriteLine("ファイルの削除に失敗しました")
+                            MsgBox("ファイルの削除に失敗しました")
                         End Try
                     End If
                 End If

@@ -13,6 +13,11 @@ Public Class CryptTests
         PutCard("0123456789ABCDEF")
         Dim f As Form1 = StartForm1()
         Dim files As String() = {NewFile("a.txt", "みかん"), NewFile("b.dat", "orange 2")}
+        '7za.exeのコマンドラインを記録する
+        File.WriteAllText(Path.Combine(WorkDir, "7za.exe"), "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & WorkDir & "/args""" & vbLf & "exec 7za ""$@""" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(WorkDir, "7za.exe")).WaitForExit()
+        Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", WorkDir & ":" & oldPath)
 
         f.ListBox1.Items.AddRange(files)
         f.angou()
@@ -29,6 +34,33 @@ Public Class CryptTests
         Assert.Equal("orange 2", File.ReadAllText(files(1)))
         Assert.False(File.Exists(files(0) & ".zip"))
         Assert.False(File.Exists(files(1) & ".zip"))
+        Environment.SetEnvironmentVariable("PATH", oldPath)
+        'パスワード(カードのUID)はコマンドラインに載らない
+        Assert.Contains("-mem=AES256", File.ReadAllText(Path.Combine(WorkDir, "args")))
+        Assert.DoesNotContain("0123456789ABCDEF", File.ReadAllText(Path.Combine(WorkDir, "args")))
+    End Sub
+
+    <Fact>
+    Public Sub EncryptMenuEncryptsAZipInsteadOfExtractingIt()
+        File.WriteAllText(IniFile, "[SYSTEM]" & vbCrLf & "key2=1" & vbCrLf)
+        PutCard("0123456789ABCDEF")
+        Dim f As Form1 = StartForm1()
+        Dim p As String = NewFile("g.txt", "zip")
+        f.ListBox1.Items.Add(p)
+        f.angou()
+
+        'ファイルダイアログのファイル名欄に入れて開く
+        Using OnOpenForms(Function(d)
+                              Dim box As ComboBox = d.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                              If box Is Nothing Then Return False
+                              box.Text = p & ".zip"
+                              d.AcceptButton.PerformClick()
+                              Return True
+                          End Function)
+            f.暗号化EToolStripMenuItem.PerformClick()
+        End Using
+        Assert.True(File.Exists(p & ".zip.zip"))
+        Assert.True(File.Exists(p & ".zip"))
     End Sub
 
     <Fact>
