@@ -36,8 +36,9 @@ Public Class CryptTests
         Assert.False(File.Exists(files(1) & ".zip"))
         Environment.SetEnvironmentVariable("PATH", oldPath)
         'パスワード(カードのUID)はコマンドラインに載らない
-        Assert.Contains("-mem=AES256", File.ReadAllText(Path.Combine(WorkDir, "args")))
-        Assert.DoesNotContain("0123456789ABCDEF", File.ReadAllText(Path.Combine(WorkDir, "args")))
+        Dim commandLines As String = File.ReadAllText(Path.Combine(WorkDir, "args"))
+        Assert.Contains("-mem=AES256", commandLines)
+        Assert.DoesNotContain("0123456789ABCDEF", commandLines)
     End Sub
 
     <Fact>
