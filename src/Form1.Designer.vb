@@ -33,13 +33,13 @@ Partial Class Form1
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.ファイルFToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.暗号化EToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.復号化DToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.終了XToolStripMenuItem = New System.Windows.Forms.ToolStripSeparator()
-        Me.終了XToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.復号DToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.終了XToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.オプションOToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.設定TToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ヘルプHToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ヘルプCToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ヘルプの表示HToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButton2 = New System.Windows.Forms.ToolStripButton()
@@ -116,7 +116,7 @@ Partial Class Form1
         '
         'ファイルFToolStripMenuItem
         '
-        Me.ファイルFToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.暗号化EToolStripMenuItem, Me.復号化DToolStripMenuItem, Me.終了XToolStripMenuItem, Me.終了XToolStripMenuItem1})
+        Me.ファイルFToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.暗号化EToolStripMenuItem, Me.復号DToolStripMenuItem, Me.ToolStripSeparator1, Me.終了XToolStripMenuItem})
         Me.ファイルFToolStripMenuItem.Name = "ファイルFToolStripMenuItem"
         Me.ファイルFToolStripMenuItem.Size = New System.Drawing.Size(66, 20)
         Me.ファイルFToolStripMenuItem.Text = "ファイル(&F)"
@@ -127,22 +127,22 @@ Partial Class Form1
         Me.暗号化EToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
         Me.暗号化EToolStripMenuItem.Text = "暗号化(&E)..."
         '
-        '復号化DToolStripMenuItem
+        '復号DToolStripMenuItem
         '
-        Me.復号化DToolStripMenuItem.Name = "復号化DToolStripMenuItem"
-        Me.復号化DToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
-        Me.復号化DToolStripMenuItem.Text = "復号(&D)..."
+        Me.復号DToolStripMenuItem.Name = "復号DToolStripMenuItem"
+        Me.復号DToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
+        Me.復号DToolStripMenuItem.Text = "復号(&D)..."
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(130, 6)
         '
         '終了XToolStripMenuItem
         '
         Me.終了XToolStripMenuItem.Name = "終了XToolStripMenuItem"
-        Me.終了XToolStripMenuItem.Size = New System.Drawing.Size(130, 6)
-        '
-        '終了XToolStripMenuItem1
-        '
-        Me.終了XToolStripMenuItem1.Name = "終了XToolStripMenuItem1"
-        Me.終了XToolStripMenuItem1.Size = New System.Drawing.Size(133, 22)
-        Me.終了XToolStripMenuItem1.Text = "終了(&X)"
+        Me.終了XToolStripMenuItem.Size = New System.Drawing.Size(133, 22)
+        Me.終了XToolStripMenuItem.Text = "終了(&X)"
         '
         'オプションOToolStripMenuItem
         '
@@ -159,16 +159,16 @@ Partial Class Form1
         '
         'ヘルプHToolStripMenuItem
         '
-        Me.ヘルプHToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ヘルプCToolStripMenuItem})
+        Me.ヘルプHToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ヘルプの表示HToolStripMenuItem})
         Me.ヘルプHToolStripMenuItem.Name = "ヘルプHToolStripMenuItem"
         Me.ヘルプHToolStripMenuItem.Size = New System.Drawing.Size(65, 20)
         Me.ヘルプHToolStripMenuItem.Text = "ヘルプ(&H)"
         '
-        'ヘルプCToolStripMenuItem
+        'ヘルプの表示HToolStripMenuItem
         '
-        Me.ヘルプCToolStripMenuItem.Name = "ヘルプCToolStripMenuItem"
-        Me.ヘルプCToolStripMenuItem.Size = New System.Drawing.Size(154, 22)
-        Me.ヘルプCToolStripMenuItem.Text = "ヘルプの表示(&H)"
+        Me.ヘルプの表示HToolStripMenuItem.Name = "ヘルプの表示HToolStripMenuItem"
+        Me.ヘルプの表示HToolStripMenuItem.Size = New System.Drawing.Size(154, 22)
+        Me.ヘルプの表示HToolStripMenuItem.Text = "ヘルプの表示(&H)"
         '
         'ToolStrip1
         '
@@ -259,13 +259,13 @@ Partial Class Form1
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents ファイルFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 暗号化EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 復号化DToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 復号DToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents オプションOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 設定TToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ヘルプHToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ヘルプCToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents 終了XToolStripMenuItem As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents 終了XToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ヘルプの表示HToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 終了XToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton

@@ -98,7 +98,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub 復号DToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 復号化DToolStripMenuItem.Click
+    Private Sub 復号DToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 復号DToolStripMenuItem.Click
         Dim ofd As New OpenFileDialog()
 
         ofd.Multiselect = True
@@ -119,7 +119,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub 終了XToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 終了XToolStripMenuItem1.Click
+    Private Sub 終了XToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 終了XToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -222,7 +222,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub ヘルプCToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ヘルプCToolStripMenuItem.Click
+    Private Sub ヘルプの表示HToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ヘルプの表示HToolStripMenuItem.Click
 
         Dim sN As Process = Process.Start(My.Application.Info.DirectoryPath & "\Readme.txt")
     End Sub
@@ -240,7 +240,7 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
-        復号化DToolStripMenuItem.PerformClick()
+        復号DToolStripMenuItem.PerformClick()
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
@@ -248,7 +248,7 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
-        ヘルプCToolStripMenuItem.PerformClick()
+        ヘルプの表示HToolStripMenuItem.PerformClick()
     End Sub
 
   

@@ -43,7 +43,7 @@ Public Class SettingsTests
     Public Sub ReadmeShipsBesideTheProgramAndExitClosesForm1()
         Assert.True(File.Exists(Path.Combine(My.MyProject.Application.Info.DirectoryPath, "Readme.txt")))
         Dim f As Form1 = StartForm1()
-        f.終了XToolStripMenuItem1.PerformClick()
+        f.終了XToolStripMenuItem.PerformClick()
         Assert.True(f.IsDisposed)
     End Sub
 End Class
