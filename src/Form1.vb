@@ -144,17 +144,16 @@ Public Class Form1
             f2.Dispose()
         End While
 
-        Dim extY As String, pathY As String, fnameY As String
+        Dim ext As String, folder As String
         For i As Integer = 0 To ListBox1.Items.Count - 1
 
-            extY = Path.GetExtension(ListBox1.Items(i))
-            pathY = Path.GetDirectoryName(ListBox1.Items(i))
-            fnameY = Path.GetFileNameWithoutExtension(ListBox1.Items(i))
+            ext = Path.GetExtension(ListBox1.Items(i))
+            folder = Path.GetDirectoryName(ListBox1.Items(i))
 
-            If extY = ".zip" AndAlso Not encrypt Then
+            If ext = ".zip" AndAlso Not encrypt Then
                 Dim oPsi As New System.Diagnostics.ProcessStartInfo
                 oPsi.FileName = "7za.exe"
-                oPsi.Arguments = "x" & " " & "-y" & " " & "-o" & pathY & Path.DirectorySeparatorChar & " " & """" & ListBox1.Items.Item(i) & """"
+                oPsi.Arguments = "x" & " " & "-y" & " " & "-o" & folder & Path.DirectorySeparatorChar & " " & """" & ListBox1.Items.Item(i) & """"
                 oPsi.CreateNoWindow = True
                 oPsi.UseShellExecute = False
                 oPsi.RedirectStandardOutput = True
@@ -183,27 +182,27 @@ Public Class Form1
                 End If
 
             Else
-                Dim oPsi0 As New System.Diagnostics.ProcessStartInfo
-                oPsi0.FileName = "7za.exe"
-                oPsi0.Arguments = "a" & " " & "-mem=AES256" & " -ssw" & " " & "-p" & " " & """" & ListBox1.Items.Item(i) & ".zip" & """" & " " & """" & ListBox1.Items.Item(i) & """"
+                Dim oPsi As New System.Diagnostics.ProcessStartInfo
+                oPsi.FileName = "7za.exe"
+                oPsi.Arguments = "a" & " " & "-mem=AES256" & " -ssw" & " " & "-p" & " " & """" & ListBox1.Items.Item(i) & ".zip" & """" & " " & """" & ListBox1.Items.Item(i) & """"
 
 
-                oPsi0.CreateNoWindow = True
-                oPsi0.UseShellExecute = False
-                oPsi0.RedirectStandardOutput = True
-                oPsi0.RedirectStandardInput = True
+                oPsi.CreateNoWindow = True
+                oPsi.UseShellExecute = False
+                oPsi.RedirectStandardOutput = True
+                oPsi.RedirectStandardInput = True
 
-                Dim oProc0 As System.Diagnostics.Process = System.Diagnostics.Process.Start(oPsi0)
-                oProc0.StandardInput.WriteLine(txtSCardUID.Text)
-                oProc0.StandardInput.Close()
+                Dim oProc As System.Diagnostics.Process = System.Diagnostics.Process.Start(oPsi)
+                oProc.StandardInput.WriteLine(txtSCardUID.Text)
+                oProc.StandardInput.Close()
 
-                Dim v0 As String = oProc0.StandardOutput.ReadToEnd()
-                oProc0.WaitForExit()
-                oProc0.Dispose()
+                Dim v As String = oProc.StandardOutput.ReadToEnd()
+                oProc.WaitForExit()
+                oProc.Dispose()
 
-                v0 = v0.Replace(vbCr & vbCrLf, vbLf)
-                Label2.Text = v0
-                If Not v0.IndexOf("Everything is Ok") <> -1 Then
+                v = v.Replace(vbCr & vbCrLf, vbLf)
+                Label2.Text = v
+                If Not v.IndexOf("Everything is Ok") <> -1 Then
                     MsgBox("暗号化に失敗しました")
                 Else
                     If optionsettings.DelAfterE = 1 Then
@@ -224,13 +223,13 @@ Public Class Form1
 
     Private Sub ヘルプの表示HToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ヘルプの表示HToolStripMenuItem.Click
 
-        Dim sN As Process = Process.Start(My.Application.Info.DirectoryPath & "\Readme.txt")
+        Process.Start(My.Application.Info.DirectoryPath & "\Readme.txt")
     End Sub
 
     Private Sub 設定TToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 設定TToolStripMenuItem.Click
 
-        Dim fn As New Form3()
-        fn.ShowDialog(Me)
+        Dim f3 As New Form3()
+        f3.ShowDialog(Me)
 
 
     End Sub
