@@ -65,7 +65,7 @@ Public Class Form1
         optionsettings.saizenmen = GetPrivateProfileInt("SYSTEM", "key3", 0, inifile)
         Timer1.Start()
 
-        If optionsettings.saizenmen = "1" Then
+        If optionsettings.saizenmen = 1 Then
             TopMost = True
         End If
         Label2.Text = ""
@@ -169,7 +169,7 @@ Public Class Form1
                 oProc.Dispose()
                 v = v.Replace(vbCr & vbCrLf, vbLf)
                 Label2.Text = v
-                If Not v.IndexOf("Everything is Ok") <> -1 Then
+                If v.IndexOf("Everything is Ok") = -1 Then
                     MsgBox("復号に失敗しました")
                 Else
                     If optionsettings.DelAfterD = 1 Then
@@ -202,7 +202,7 @@ Public Class Form1
 
                 v = v.Replace(vbCr & vbCrLf, vbLf)
                 Label2.Text = v
-                If Not v.IndexOf("Everything is Ok") <> -1 Then
+                If v.IndexOf("Everything is Ok") = -1 Then
                     MsgBox("暗号化に失敗しました")
                 Else
                     If optionsettings.DelAfterE = 1 Then
